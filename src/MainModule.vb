@@ -36,6 +36,16 @@ Module MainModule
         Return True
     End Function
 
+    ''' <summary>
+    ''' For "U" the stored user ID and licence key are checked; an empty ID or key fails without asking
+    ''' the key check.
+    ''' </summary>
+    Public Function KeyCheck(ByVal strType As String) As Boolean
+        If strType <> "U" Then Return False
+        If Settings.Instance.UserID = "" Or Settings.Instance.UserKey = "" Then Return False
+        Return LicenceServer.CheckKey(strType, Settings.Instance.UserID, Settings.Instance.UserKey)
+    End Function
+
     Public Sub SetStartup()
         Dim strStartupPath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Startup)
         ' The shortcut targets ProductName.exe in the start-up folder, so the executable must

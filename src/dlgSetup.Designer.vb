@@ -220,6 +220,7 @@ Partial Class dlgSetup
         '
         'lbFolder
         '
+        Me.lbFolder.AllowDrop = True
         Me.lbFolder.FormattingEnabled = True
         Me.lbFolder.ItemHeight = 12
         Me.lbFolder.Location = New System.Drawing.Point(16, 16)

@@ -81,6 +81,7 @@ Public Class frmMain
             Dim dlgLicence As New dlgLicenceKey
             If dlgLicence.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then Me.Close()
             dlgLicence.Dispose()
+            If Me.IsDisposed Then Exit Sub
             '*************************************************
         End If
 
@@ -263,8 +264,8 @@ Public Class frmMain
                 strCurrentFile = GetFileByRandom(alNewFiles)
             ElseIf Settings.Instance.OrderIndex = 1 Then
                 ' OrderIndex 1 steps through the current file's folder and jumps to a random
-                ' folder at its end.
-                Dim alNewFiles = GetFiles(System.IO.Path.GetDirectoryName(strCurrentFile))
+                ' folder at its end, or when there is no current file yet.
+                Dim alNewFiles = If(strCurrentFile = "", New ArrayList, GetFiles(System.IO.Path.GetDirectoryName(strCurrentFile)))
                 ' IndexOf returns -1 when the current file is not in the list, so the step starts
                 ' again at the first file.
                 Dim intIndex = CInt(alNewFiles.IndexOf(strCurrentFile)) + 1
@@ -278,11 +279,12 @@ Public Class frmMain
                 End If
             ElseIf Settings.Instance.OrderIndex = 2 Then
                 ' OrderIndex 2 steps through the files, then through the folders in list order,
-                ' wrapping from the last folder to the first.
-                Dim alNewFiles = GetFiles(System.IO.Path.GetDirectoryName(strCurrentFile))
+                ' wrapping from the last folder to the first; with no current file yet it starts
+                ' at the first folder.
+                Dim alNewFiles = If(strCurrentFile = "", New ArrayList, GetFiles(System.IO.Path.GetDirectoryName(strCurrentFile)))
                 Dim intIndex = CInt(alNewFiles.IndexOf(strCurrentFile)) + 1
                 If alNewFiles.Count = intIndex Then
-                    intIndex = Array.IndexOf(strFolderPath, System.IO.Path.GetDirectoryName(strCurrentFile)) + 1
+                    intIndex = If(strCurrentFile = "", 0, Array.IndexOf(strFolderPath, System.IO.Path.GetDirectoryName(strCurrentFile)) + 1)
                     If strFolderPath.Length = intIndex Then intIndex = 0
                     ' One is taken off so the loop's first pass lands on the folder to try;
                     ' folders with no matching files are passed over.

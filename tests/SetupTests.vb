@@ -25,6 +25,7 @@ Public Class SetupTests
                     .chkGIFFile.Checked = False
                     .cbAutoChange.SelectedIndex = 0
                     .udInterval.Value = 45
+                    .lbTime.Items.Add("07:30")
                     .cbViewPattern.SelectedIndex = 1
                     .cbWidePattern.SelectedIndex = 2
                     .cbOrder.SelectedIndex = 2
@@ -41,6 +42,7 @@ Public Class SetupTests
         Settings.LoadFromBinaryFile()
         With Settings.Instance
             Assert.Equal({a, b}, .FolderPath)
+            Assert.Equal({"10:00", "07:30"}, .ChangeTime)
             Assert.Equal({True, False, 0, 45, 1, 2, 2}, New Object() { .CheckSubFolder, .GIFFile, .AutoChangeIndex, .ChangeInterval, .ViewPatternIndex, .WidePatternIndex, .OrderIndex})
             Assert.Equal("Red", .BackgroundColor.Name)
         End With

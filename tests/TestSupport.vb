@@ -28,11 +28,15 @@ Friend Module TestSupport
                 Dim watchdog As New Timer With {.Interval = 10000}
                 AddHandler watchdog.Tick,
                     Sub()
-                        Dim open = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible).ToList()
-                        For Each f In open.Intersect(waiting)
-                            f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
-                        Next
-                        waiting = open
+                        Try
+                            Dim open = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible).ToList()
+                            For Each f In open.Intersect(waiting)
+                                f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
+                            Next
+                            waiting = open
+                        Catch ex As InvalidOperationException
+                            ' The forms of the test's thread changed while they were read; look again next time.
+                        End Try
                     End Sub
                 watchdog.Start()
                 ready.Set()

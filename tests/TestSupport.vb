@@ -115,7 +115,7 @@ Friend Module TestSupport
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
-                        Dim dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                Dim dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
                 If posted OrElse dialog Is Nothing Then Return
                 captions.Add(dialog.Text)
                 Dim index = captions.Count - 1

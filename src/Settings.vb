@@ -54,7 +54,20 @@ Public Class Settings
     Public Property ViewPatternIndex() As Integer = 2
     Public Property WidePatternIndex() As Integer = 0
     Public Property OrderIndex() As Integer = 0
+    <XmlIgnore()> _
     Public Property BackgroundColor() As Color = Color.Black
+    ''' <summary>
+    ''' BackgroundColor in the XML form, by its name, since Color has no settable members.
+    ''' </summary>
+    <XmlElement("BackgroundColor")> _
+    Public Property BackgroundColorName() As String
+        Get
+            Return BackgroundColor.Name
+        End Get
+        Set(ByVal value As String)
+            BackgroundColor = Color.FromName(value)
+        End Set
+    End Property
 
     Public Property CurrentFile() As String = ""
 
@@ -97,9 +110,12 @@ Public Class Settings
         Dim fs As New IO.FileStream(strFilePath, IO.FileMode.Open, IO.FileAccess.Read)
 
         Dim xs As XmlSerializer = New XmlSerializer(GetType(Settings))
-        Dim obj As Object = xs.Deserialize(fs)
-
-        fs.Close()
+        Dim obj As Object
+        Try
+            obj = xs.Deserialize(fs)
+        Finally
+            fs.Close()
+        End Try
 
         Instance = DirectCast(obj, Settings)
 
@@ -128,9 +144,12 @@ Public Class Settings
         Dim bf As New BinaryFormatter()
         ' The binder limits which types the file may create.
         bf.Binder = New SettingsBinder()
-        Dim obj As Object = bf.Deserialize(fs)
-
-        fs.Close()
+        Dim obj As Object
+        Try
+            obj = bf.Deserialize(fs)
+        Finally
+            fs.Close()
+        End Try
 
         Instance = DirectCast(obj, Settings)
 

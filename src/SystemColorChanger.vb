@@ -30,7 +30,8 @@ Public Class SystemColorChanger
         Dim RGB As Integer
         Dim tempColor As Color
         result = GetSysColor(1)
-        If result = 0 Then
+        ' Zero is black as well; only an index with no brush is an error.
+        If result = 0 AndAlso GetSysColorBrush(1) = IntPtr.Zero Then
             MessageBox.Show("デスクトップの背景色を取得できませんでした。", _
                 "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             ' Nothing here becomes an empty Color, not a null reference.
@@ -56,5 +57,8 @@ Public Class SystemColorChanger
 
     Private Declare Function GetSysColor Lib "User32.dll" _
         Alias "GetSysColor" (ByVal nIndex As Integer) As Integer
+
+    Private Declare Function GetSysColorBrush Lib "User32.dll" _
+        Alias "GetSysColorBrush" (ByVal nIndex As Integer) As IntPtr
 
 End Class

@@ -117,8 +117,7 @@ Public Class dlgSetup
     ''' </summary>
     ''' <remarks>Drop された対象が Folder であれば アクションを許可する</remarks>
     Private Sub lbFolder_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lbFolder.DragEnter
-        ' Any file-drop data is accepted. DragDrop adds every dropped path without checking that
-        ' it is a folder.
+        ' Any file-drop data is accepted. DragDrop adds only the dropped paths that are folders.
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Move
         Else
@@ -134,6 +133,7 @@ Public Class dlgSetup
         ' The FileDrop format holds an array of full paths.
         Dim s As String() = e.Data.GetData(DataFormats.FileDrop, False)
         For Each item As String In s
+            If Not System.IO.Directory.Exists(item) Then Continue For
             '** 既に登録されていればエラーを表示
             If lbFolder.Items.Contains(item) Then
                 MessageBox.Show(item & " は既に登録されています。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -155,6 +155,7 @@ Public Class dlgSetup
         fbd.ShowNewFolderButton = True
 
         If fbd.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
+            fbd.Dispose()
             Exit Sub
         End If
 
@@ -312,9 +313,13 @@ Public Class dlgSetup
         ' inset 3 from the top left.
         rect.Height = CSng((e.Bounds.Height - 7))
         '** 色のサンプルを描画
-        e.Graphics.FillRectangle(New SolidBrush(Color.FromName(strColorName)), rect.X, rect.Y, rect.Width, rect.Height)
+        Using brSample As New SolidBrush(Color.FromName(strColorName))
+            e.Graphics.FillRectangle(brSample, rect.X, rect.Y, rect.Width, rect.Height)
+        End Using
         '** サンプルを描画した色を枠線で囲む
-        e.Graphics.DrawRectangle(New Pen(e.ForeColor), rect.X, rect.Y, rect.Width, rect.Height)
+        Using pnFrame As New Pen(e.ForeColor)
+            e.Graphics.DrawRectangle(pnFrame, rect.X, rect.Y, rect.Width, rect.Height)
+        End Using
         '** 色の名前を描画する場所の設定
         Dim rect2 As New RectangleF()
         ' The name starts 5 past the swatch, 38 from the item's left edge.
@@ -323,7 +328,9 @@ Public Class dlgSetup
         rect2.Width = e.Bounds.Width - rect.Width
         rect2.Height = e.Bounds.Height
         '** 色の名前を描画
-        e.Graphics.DrawString(strColorName, e.Font, New SolidBrush(e.ForeColor), rect2)
+        Using brText As New SolidBrush(e.ForeColor)
+            e.Graphics.DrawString(strColorName, e.Font, brText, rect2)
+        End Using
         '** フォーカスの四角形を描画 
         e.DrawFocusRectangle()
     End Sub

@@ -64,6 +64,7 @@ Public Class frmMain
 
         SetFolderPath()
         AddHandler timer.Elapsed, AddressOf TimerProcess
+        timer.SynchronizingObject = Me
         ResetdlgMonitor()
 
         'Noticeを作成
@@ -99,7 +100,10 @@ Public Class frmMain
         e As FormClosedEventArgs) Handles Me.FormClosed
         '終了処理
 
-        If Not timer Is Nothing Then timer = Nothing
+        If Not timer Is Nothing Then
+            timer.Dispose()
+            timer = Nothing
+        End If
         If Not dlgMoni Is Nothing AndAlso dlgMoni.pbWallpaper.Image IsNot Nothing Then dlgMoni.pbWallpaper.Image.Dispose()
         If Not dlgMoni Is Nothing Then dlgMoni.Dispose()
         If Settings.Instance.DeleteWallpaper Then
@@ -195,7 +199,7 @@ Public Class frmMain
                 ReDim Preserve strFolderPath(strFolderPath.Length)
             End If
             strFolderPath(strFolderPath.Length - 1) = strPath
-            If Settings.Instance.CheckSubFolder Then GetPathes(System.IO.Directory.GetDirectories(strPath))
+            If Settings.Instance.CheckSubFolder AndAlso System.IO.Directory.Exists(strPath) Then GetPathes(System.IO.Directory.GetDirectories(strPath))
         Next
     End Sub
 
@@ -219,7 +223,7 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Raised on a thread-pool thread by System.Timers.Timer, not on the form's thread.
+    ''' Raised by System.Timers.Timer on the form's thread, which its SynchronizingObject names.
     ''' </summary>
     Public Sub TimerProcess(sender As Object,
             e As System.Timers.ElapsedEventArgs)
@@ -270,9 +274,14 @@ Public Class frmMain
                 ' again at the first file.
                 Dim intIndex = CInt(alNewFiles.IndexOf(strCurrentFile)) + 1
                 If alNewFiles.Count = intIndex Then
-                    Dim strCurrentFolder = GetFolderByRandom()
-                    If strCurrentFolder Is Nothing Then Exit Sub
-                    alNewFiles = GetFiles(strCurrentFolder)
+                    Dim strCurrentFolder As String
+                    Do
+                        strCurrentFolder = GetFolderByRandom()
+                        If strCurrentFolder Is Nothing Then Exit Sub
+                        alNewFiles = GetFiles(strCurrentFolder)
+                        ' A folder with no matching files is blanked out, as with OrderIndex 0.
+                        If alNewFiles.Count = 0 Then Array.Clear(strFolderPath, Array.IndexOf(strFolderPath, strCurrentFolder), 1)
+                    Loop Until alNewFiles.Count <> 0
                     strCurrentFile = CStr(alNewFiles(0))
                 Else
                     strCurrentFile = CStr(alNewFiles(intIndex))
@@ -287,12 +296,14 @@ Public Class frmMain
                     intIndex = If(strCurrentFile = "", 0, Array.IndexOf(strFolderPath, System.IO.Path.GetDirectoryName(strCurrentFile)) + 1)
                     If strFolderPath.Length = intIndex Then intIndex = 0
                     ' One is taken off so the loop's first pass lands on the folder to try;
-                    ' folders with no matching files are passed over.
+                    ' folders with no matching files are passed over, wrapping from the last
+                    ' folder to the first, and each folder is tried once at most.
                     intIndex -= 1
+                    Dim intLast = intIndex + strFolderPath.Length
                     Do
                         intIndex += 1
-                        alNewFiles = GetFiles(strFolderPath(intIndex))
-                    Loop While alNewFiles.Count = 0
+                        alNewFiles = GetFiles(strFolderPath(intIndex Mod strFolderPath.Length))
+                    Loop While alNewFiles.Count = 0 AndAlso intIndex < intLast
                     strCurrentFile = CStr(alNewFiles(0))
                 Else
                     strCurrentFile = CStr(alNewFiles(intIndex))
@@ -325,8 +336,7 @@ Public Class frmMain
 
             'Monitor
             Dim d As New SetMonitorDelegate(AddressOf SetMonitor)
-            ' Invoke runs SetMonitor on the form's thread and waits, because this method can run
-            ' on the timer thread.
+            ' Invoke runs SetMonitor on the form's thread and waits.
             Me.Invoke(d, New Object() {strTempPath})
 
             'ガベージコレクション
@@ -348,18 +358,19 @@ Public Class frmMain
     End Sub
 
     Private Function GetFolderByRandom() As String
-        ' Returns Nothing only when a single configured folder is missing; otherwise a missing
-        ' folder is blanked out and another one drawn.
+        ' Returns Nothing when no folder is left but the missing one drawn; otherwise a missing
+        ' or blanked folder is blanked out and another one drawn.
         Dim intIndex = GetRandomNumber(strFolderPath.Length)
         Dim strResult = strFolderPath(intIndex)
         Do While Not System.IO.Directory.Exists(strResult)
-            If strFolderPath.Length = 1 Then
+            If strFolderPath.Length = 1 OrElse Array.TrueForAll(strFolderPath, Function(strPath) strPath Is Nothing OrElse strPath = strResult) Then
                 MessageBox.Show("フォルダが存在しません。設定よりフォルダを再設定してください。",
                         Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return Nothing
             End If
             Array.Clear(strFolderPath, intIndex, 1)
-            strResult = strFolderPath(GetRandomNumber(strFolderPath.Length))
+            intIndex = GetRandomNumber(strFolderPath.Length)
+            strResult = strFolderPath(intIndex)
         Loop
 
         Return strResult

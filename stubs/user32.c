@@ -1,6 +1,6 @@
 /*
  * Stand-in for the Windows desktop's User32.dll, built as libUser32.so beside 壁CHAN.exe.
- * It holds only the three calls that 壁CHAN declares. There is no desktop here: it keeps what it is
+ * It holds only the four calls that 壁CHAN declares. There is no desktop here: it keeps what it is
  * told (the system colours, the wallpaper path, which SPI_GETDESKWALLPAPER gives back) and writes
  * a line to standard error for each colour call and each wallpaper set, so a run shows what the
  * desktop was told.
@@ -30,6 +30,12 @@ int GetSysColor(int nIndex)
     int value = (nIndex >= 0 && nIndex < COLOR_COUNT) ? sys_colors[nIndex] : 0;
     fprintf(stderr, "User32: GetSysColor %d = %06X\n", nIndex, value);
     return value;
+}
+
+/* A supported index has a brush, which here is the colour's own slot; another index has none. */
+void *GetSysColorBrush(int nIndex)
+{
+    return (nIndex >= 0 && nIndex < COLOR_COUNT) ? &sys_colors[nIndex] : NULL;
 }
 
 int SystemParametersInfoA(int uiAction, int uiParam, char *pvParam, int fWinIni)

@@ -69,9 +69,6 @@ Public Class OtherTests
             bf.Serialize(fs, New ArrayList From {"x"})
         End Using
         Assert.Throws(Of SerializationException)(Sub() Settings.LoadFromBinaryFile())
-        ' The refused file's stream is left to the finalizer.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
         Assert.Same(loaded, Settings.Instance)
     End Sub
 
@@ -80,11 +77,13 @@ Public Class OtherTests
         FreshSettings()
         Settings.Instance.ChangeTime = {"07:30", "21:00"}
         Settings.Instance.UserID = "user"
+        Settings.Instance.BackgroundColor = Color.Red
         Settings.SaveToXmlFile()
         Settings.Instance = Nothing
         Settings.LoadFromXmlFile()
         Assert.Equal({"07:30", "21:00"}, Settings.Instance.ChangeTime)
         Assert.Equal("user", Settings.Instance.UserID)
+        Assert.Equal(Color.Red, Settings.Instance.BackgroundColor)
 
         Settings.RenewSettings()
         Settings.Instance = Nothing

@@ -58,6 +58,10 @@ Public Class SetupTests
         Assert.Equal({"White"}, colours.Where(Function(c) Color.FromName(c).ToArgb() = Color.White.ToArgb()))
         Dim desktop = SystemColorChanger.GetBackgroundColor()
         Assert.Equal({255, 0, 0}, {CInt(desktop.R), CInt(desktop.G), CInt(desktop.B)})
+        ' Black, whose value is zero, is read back with no error.
+        SystemColorChanger.SetBackgroundColor(Color.Black)
+        Drive(Sub() desktop = SystemColorChanger.GetBackgroundColor())
+        Assert.Equal(Color.Black.ToArgb(), desktop.ToArgb())
         f.Close()
     End Sub
 

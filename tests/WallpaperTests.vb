@@ -36,7 +36,8 @@ Public Class WallpaperTests
         Dim a = ImageFolder("a", New Size(8, 8), "2.png", "1.bmp")
         Dim b = ImageFolder("b", New Size(8, 8), "3.png")
         Settings.Instance.OrderIndex = 2
-        Dim f = StartMain(a, b)
+        ' The folders with no image at the end of the list are passed over to the first.
+        Dim f = StartMain(a, b, ImageFolder("c", New Size(8, 8)), ImageFolder("d", New Size(8, 8)))
         Dim shown As New List(Of String)
         For i = 1 To 4
             f.cmsUpdate.PerformClick()
@@ -48,6 +49,13 @@ Public Class WallpaperTests
         Settings.Instance.CurrentFile = ""
         f.cmsUpdate.PerformClick()
         Assert.Contains(Path.GetFileName(Settings.Instance.CurrentFile), {"1.bmp", "3.png"})
+        ' At a folder's end a random folder with no image is passed over, with no error.
+        Drive(Sub()
+                  For i = 1 To 12
+                      f.cmsUpdate.PerformClick()
+                  Next
+              End Sub)
+        Assert.False(f.IsDisposed)
         f.Close()
     End Sub
 
@@ -70,9 +78,18 @@ Public Class WallpaperTests
         Assert.Equal({"壁CHAN"}, Drive(Sub() f.cmsUpdate.PerformClick(), Press("OK")))
         Assert.False(f.IsDisposed)
 
+        ' So are several folders, gone or holding no image, even with subfolders on.
+        Settings.Instance.FolderPath = {Path.Combine(top, "gone"), Path.Combine(top, "gone2"), ImageFolder("empty", New Size(8, 8))}
+        Settings.Instance.CheckSubFolder = True
+        f.Close()
+        f = StartMain()
+        Assert.Equal({"壁CHAN"}, Drive(Sub() f.cmsUpdate.PerformClick(), Press("OK")))
+        Assert.False(f.IsDisposed)
+
         ' An image that can't be read is reported, and the program ends.
         File.WriteAllText(Path.Combine(top, "bad.bmp"), "not an image")
         Settings.Instance.FolderPath = {top}
+        Settings.Instance.CheckSubFolder = False
         f.Close()
         f = StartMain()
         Assert.Equal({"エラー"}, Drive(Sub() f.cmsUpdate.PerformClick(), Press("OK")))
@@ -98,6 +115,7 @@ Public Class WallpaperTests
         FreshSettings()
         Dim dir = ImageFolder("timer", New Size(8, 8), "a.png")
         Settings.Instance.ChangeInterval = 15
+        Settings.Instance.ShowMonitor = True
         Dim f = StartMain(dir)
         Dim timer = DirectCast(Field(f, "timer"), Timers.Timer)
         For Each c In {({0, 900000}), ({1, 60000}), ({2, 0}), ({3, 0})}
@@ -120,6 +138,22 @@ Public Class WallpaperTests
         Settings.Instance.AutoChangeIndex = 0
         f.TimerProcess(timer, Nothing)
         Assert.True(File.Exists(TempBmp))
+
+        ' The timer's own change runs on the form's thread, where the monitor's picture lives.
+        File.Delete(TempBmp)
+        CallPrivate(f, "SetTimer")
+        timer.Interval = 100
+        Control.CheckForIllegalCrossThreadCalls = True
+        Try
+            Dim waited = Stopwatch.StartNew()
+            Do Until File.Exists(TempBmp) OrElse waited.ElapsedMilliseconds > 5000
+                Application.DoEvents()
+            Loop
+        Finally
+            Control.CheckForIllegalCrossThreadCalls = False
+        End Try
+        Assert.True(File.Exists(TempBmp))
+        Assert.NotNull(DirectCast(Field(f, "dlgMoni"), dlgMonitor).pbWallpaper.Image)
         f.Close()
     End Sub
 

@@ -195,8 +195,8 @@ Public Class dlgSetup
     Private Sub cbAutoChange_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbAutoChange.SelectedIndexChanged
         ' Both panels sit at the same position. Index 0 shows the interval, index 1 shows the time
         ' list, and indexes 2 and 3 show neither.
-        pnlAutoChange1.Visible = CBool(cbAutoChange.SelectedIndex = 0)
-        pnlAutoChange2.Visible = CBool(cbAutoChange.SelectedIndex = 1)
+        pnlAutoChange1.Visible = (cbAutoChange.SelectedIndex = 0)
+        pnlAutoChange2.Visible = (cbAutoChange.SelectedIndex = 1)
     End Sub
 
     ''' <summary>
@@ -287,8 +287,8 @@ Public Class dlgSetup
     Private Sub cbViewPattern_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbViewPattern.SelectedIndexChanged
         ' The size choice only applies to index 2, the scale option, so it is disabled for centre
         ' and tile.
-        lblWidePattern.Enabled = CBool(cbViewPattern.SelectedIndex = 2)
-        cbWidePattern.Enabled = CBool(cbViewPattern.SelectedIndex = 2)
+        lblWidePattern.Enabled = (cbViewPattern.SelectedIndex = 2)
+        cbWidePattern.Enabled = (cbViewPattern.SelectedIndex = 2)
     End Sub
 
     ''' <summary>
@@ -308,10 +308,10 @@ Public Class dlgSetup
         Dim rect As New RectangleF()
         rect.X = e.Bounds.X + 3
         rect.Y = e.Bounds.Y + 3
-        rect.Width = CSng(30)
+        rect.Width = 30
         ' The swatch is 30 wide and 7 shorter than the item. For a 16-pixel item it is 9 high,
         ' inset 3 from the top left.
-        rect.Height = CSng((e.Bounds.Height - 7))
+        rect.Height = e.Bounds.Height - 7
         '** 色のサンプルを描画
         Using brSample As New SolidBrush(Color.FromName(strColorName))
             e.Graphics.FillRectangle(brSample, rect.X, rect.Y, rect.Width, rect.Height)
@@ -455,7 +455,7 @@ Public Class dlgSetup
         If cbBackgroundColor.Items.Count <> 0 Then cbBackgroundColor.SelectedIndex = 0
 
         '** Settings から書かれている色を表示する
-        cbBackgroundColor.Text = CStr(Settings.Instance.BackgroundColor.ToString.Replace("Color [", "").Replace("]", ""))
+        cbBackgroundColor.Text = Settings.Instance.BackgroundColor.ToString.Replace("Color [", "").Replace("]", "")
 
     End Sub
 

@@ -272,7 +272,7 @@ Public Class frmMain
                 Dim alNewFiles = If(strCurrentFile = "", New ArrayList, GetFiles(System.IO.Path.GetDirectoryName(strCurrentFile)))
                 ' IndexOf returns -1 when the current file is not in the list, so the step starts
                 ' again at the first file.
-                Dim intIndex = CInt(alNewFiles.IndexOf(strCurrentFile)) + 1
+                Dim intIndex = alNewFiles.IndexOf(strCurrentFile) + 1
                 If alNewFiles.Count = intIndex Then
                     Dim strCurrentFolder As String
                     Do
@@ -291,7 +291,7 @@ Public Class frmMain
                 ' wrapping from the last folder to the first; with no current file yet it starts
                 ' at the first folder.
                 Dim alNewFiles = If(strCurrentFile = "", New ArrayList, GetFiles(System.IO.Path.GetDirectoryName(strCurrentFile)))
-                Dim intIndex = CInt(alNewFiles.IndexOf(strCurrentFile)) + 1
+                Dim intIndex = alNewFiles.IndexOf(strCurrentFile) + 1
                 If alNewFiles.Count = intIndex Then
                     intIndex = If(strCurrentFile = "", 0, Array.IndexOf(strFolderPath, System.IO.Path.GetDirectoryName(strCurrentFile)) + 1)
                     If strFolderPath.Length = intIndex Then intIndex = 0
@@ -332,7 +332,7 @@ Public Class frmMain
             If Location = WallpaperLocation.Stretch And Settings.Instance.WidePatternIndex <> 0 Then
                 Location = WallpaperLocation.Center
             End If
-            WallpaperChanger.SetWallpaper(strTempPath, CType(Location, WallpaperLocation))
+            WallpaperChanger.SetWallpaper(strTempPath, Location)
 
             'Monitor
             Dim d As New SetMonitorDelegate(AddressOf SetMonitor)

@@ -96,7 +96,6 @@ Module MainModule
                 End If
             End If
         End If
-        Dim resultSize As New Size(Width, Height)
-        Return resultSize
+        Return New Size(Width, Height)
     End Function
 End Module

@@ -27,7 +27,6 @@ Public Class SystemColorChanger
 
     Public Shared Function GetBackgroundColor() As Color
         Dim result As Integer
-        Dim RGB As Integer
         Dim tempColor As Color
         result = GetSysColor(1)
         ' Zero is black as well; only an index with no brush is an error.
@@ -37,11 +36,10 @@ Public Class SystemColorChanger
             ' Nothing here becomes an empty Color, not a null reference.
             Return Nothing
         End If
-        RGB = result
         Try
             ' Red comes from the low byte: &H0080FF gives R=255, G=128, B=0.
-            tempColor = Color.FromArgb(RGB And &HFF, _
-                (RGB And &HFF00) >> 8, (RGB And &HFF0000) >> 16)
+            tempColor = Color.FromArgb(result And &HFF, _
+                (result And &HFF00) >> 8, (result And &HFF0000) >> 16)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "エラー", _
                 MessageBoxButtons.OK, MessageBoxIcon.Error)

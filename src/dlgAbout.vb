@@ -6,8 +6,6 @@ Public NotInheritable Class dlgAbout
     ''' </summary>
     Private Sub dlgAbout_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim vr As Version = My.Application.Info.Version
-
         '製品名
         lblProductName.Text = My.Application.Info.ProductName
         'バージョン

@@ -74,7 +74,7 @@ Module MainModule
         Dim Width As Integer = szScreen.Width
         Dim Height As Integer = szScreen.Height
 
-        If Settings.Instance.ViewPatternIndex <> 2 Then
+        If Settings.Instance.ViewPatternIndex <> WallpaperLocation.Stretch Then
             Width = img.Width
             Height = img.Height
         Else

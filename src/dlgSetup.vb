@@ -287,8 +287,8 @@ Public Class dlgSetup
     Private Sub cbViewPattern_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbViewPattern.SelectedIndexChanged
         ' The size choice only applies to index 2, the scale option, so it is disabled for centre
         ' and tile.
-        lblWidePattern.Enabled = (cbViewPattern.SelectedIndex = 2)
-        cbWidePattern.Enabled = (cbViewPattern.SelectedIndex = 2)
+        lblWidePattern.Enabled = (cbViewPattern.SelectedIndex = WallpaperLocation.Stretch)
+        cbWidePattern.Enabled = (cbViewPattern.SelectedIndex = WallpaperLocation.Stretch)
     End Sub
 
     ''' <summary>
